@@ -1,0 +1,17 @@
+using System.Collections.ObjectModel;
+
+namespace TestMembre.Objects
+{
+    public class StatutMembreList : ObservableCollection<StatutMembre>
+    {
+        static StatutMembreList list;
+
+        /// <summary>
+        /// Every caller gets the same static instance, shared across the application.
+        /// </summary>
+        public static StatutMembreList GetList()
+        {
+            return list;
+        }
+    }
+}
