@@ -5,7 +5,12 @@ namespace TestMembre.Objects
 {
     public class StatutMembre : INotifyPropertyChanged
     {
-        
+        public StatutMembre(String libelle)
+        {
+            ID = libelle;
+            Libelle = libelle;
+        }
+
         private String m_ID;
         public String ID {
             get { return m_ID; }

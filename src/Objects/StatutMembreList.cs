@@ -4,7 +4,7 @@ namespace TestMembre.Objects
 {
     public class StatutMembreList : ObservableCollection<StatutMembre>
     {
-        static StatutMembreList list;
+        static StatutMembreList list = new StatutMembreList();
 
         /// <summary>
         /// Every caller gets the same static instance, shared across the application.
