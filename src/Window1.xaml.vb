@@ -39,6 +39,7 @@ Partial Class Window1
         Me.lstMembres.ItemsSource = MaMembreList
 
         Me.cboStatut.ItemsSource = MaStatutList
+        Me.cboVille.ItemsSource = MaVilleList
 
         ' Binding status at load, before any member is selected, to compare with the status shown
         ' on each selection.
@@ -80,6 +81,11 @@ Partial Class Window1
         Me.txtTest.Inlines.Add(New LineBreak)
 
 
+    End Sub
+
+    Private Sub txtCodePostal_TextChanged(ByVal sender As System.Object, ByVal e As System.Windows.Controls.TextChangedEventArgs)
+        MyVilleFiltre = New VilleByCPFiltre(Me.txtCodePostal.Text)
+        MyViewVille.Filter = AddressOf MyVilleFiltre.Filtrer
     End Sub
 
 End Class
