@@ -50,6 +50,6 @@ public class ListTests
 
         Assert.Equal(new[] { "Lyon", "Villeurbanne" }, villes.Where(new VilleByCPFiltre("69").Filtrer).Select(v => v.Nom));
         Assert.Equal(villes.Count, villes.Count(new VilleByCPFiltre("").Filtrer));
-        Assert.DoesNotContain(villes, new VilleByCPFiltre("99").Filtrer);
+        Assert.DoesNotContain(villes, new VilleByCPFiltre("00").Filtrer);
     }
 }
