@@ -29,25 +29,11 @@ namespace TestMembre.Objects
             }
         }
 
-        private event PropertyChangedEventHandler PropertyChangedEvent;
-        /// <summary>
-        /// Subscriptions forward to a private backing event, so only this class can raise it.
-        /// </summary>
-        public event PropertyChangedEventHandler PropertyChanged
-        {
-            add
-            {
-                PropertyChangedEvent += value;
-            }
-            remove
-            {
-                PropertyChangedEvent -= value;
-            }
-        }
+        public event PropertyChangedEventHandler PropertyChanged;
         protected void OnPropertyChanged(string name) {
             // Copying the delegate to a local first means a handler removed between the null check
             // and the call cannot cause a null reference.
-            PropertyChangedEventHandler handler = this.PropertyChangedEvent;
+            PropertyChangedEventHandler handler = this.PropertyChanged;
             if (handler != null)
                 handler(this, new PropertyChangedEventArgs(name));
         }
